@@ -110,7 +110,7 @@ Public Class PreviewPasteBar
                     If DWM.DwmIsCompositionEnabled() Then
                         ' Glass is reapplied if composition comes back on while the window is
                         ' open. When composition goes off, only the flag is cleared here; Paint
-                        ' restores the white background.
+                        ' restores the white background and the label.
                         If Not Me.AeroActive Then
                             Me.BackColor = Color.Black
                             Dim margins As New DWM.Margins(0, 0, 25, 0)
@@ -150,6 +150,7 @@ Public Class PreviewPasteBar
                 End If
             Else
                 Me.BackColor = Color.White
+                Me.Label1.Visible = True
             End If
         End If
     End Sub
